@@ -1510,7 +1510,7 @@ Namespace ASP
             btnFillTemplate = __ctrl
             CType(__ctrl, IAttributeAccessor).SetAttribute("type", "button")
             __ctrl.ID = "btnFillTemplate"
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "font-weight: normal;" & vbCrLf & "                        display: none; position: absolute; margin-top: -60px; left: 92%; box-shadow: 2px 3px 3px 3px rgb(143, 218, 247);" & vbCrLf & "                        font-weight: bold;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "display: none; position: absolute; margin-top: -60px; left: 92%; box-shadow: 2px 3px 3px 3px rgb(143, 218, 247);" & vbCrLf & "                        font-weight: bold;")
             __ctrl.Value = "Fill Up"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
             Return __ctrl
@@ -1535,7 +1535,7 @@ Namespace ASP
             CType(__ctrl, IAttributeAccessor).SetAttribute("type", "button")
             __ctrl.ID = "btSave"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "NewButton")
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "font-weight: normal; margin-right: 40px;" & vbCrLf & "                        font-weight: bold;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "margin-right: 40px;" & vbCrLf & "                        font-weight: bold;")
             __ctrl.Value = "Save [Alt+S]"
             Return __ctrl
         End Function
