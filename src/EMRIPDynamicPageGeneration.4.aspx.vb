@@ -84,7 +84,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         Else
             hdnChanged.Value = "1"
         End If
-        Me.CreatePageFor(Request("PageType").Trim, True)
+        Me.CreatePageFor(Request("PageType").Trim, Not IsPostBack)
         Dim IpDisBLL As New IPDischargeBLL
         Dim Discharge As String = IpDisBLL.CheckDischarge(Request("IpNo"))
         If Discharge <> "" Then

@@ -542,7 +542,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                         str.Append(objBuild.Value)
                         str.AppendLine(FindText)
                         objBuild.Value = str.ToString
-                        objBuild = str.ToString
                     End If
                 Next
             Next
