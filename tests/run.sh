@@ -1,0 +1,7 @@
+#!/usr/bin/env bash
+# Builds the site and the tests, starts the site on a fresh database and runs the tests against it.
+set -e
+cd "$(dirname "$0")/.."
+bash start.sh --fresh-db
+dotnet build tests/Tests.vbproj -nologo -v q
+mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Tests.dll -noshadow
