@@ -4,4 +4,4 @@ set -e
 cd "$(dirname "$0")/.."
 bash start.sh --fresh-db
 dotnet build tests/Tests.vbproj -nologo -v q
-mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Tests.dll -noshadow
+mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/bin/Tests.dll -noshadow
