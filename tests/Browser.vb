@@ -10,7 +10,7 @@ Public Class Browser
     Public Const Page As String = "/EMR/EMRDynamicComplaintsEntry.aspx?PageType=COMPLAINTS&DoCode=D001&Title=Complaints"
     Public Const InPatient As String = Page & "&OPIP=IP&Pt_No=P001&IpNo=5001"
     ''' <summary>Each section flag set as the page's lost client script would set it.</summary>
-    Public Shared ReadOnly Flags() As String = {"hidSystemsRevValid", "V", "hidHistoryValid", "V", "hidFamilyValid", "V", "hidPastMediValid", "V", "hidLabValid", "V", "hidPatientRecValid", "V",
+    Private Shared ReadOnly Flags() As String = {"hidSystemsRevValid", "V", "hidHistoryValid", "V", "hidFamilyValid", "V", "hidPastMediValid", "V", "hidLabValid", "V", "hidPatientRecValid", "V",
                                                 "hidPatientFeelValid", "V", "hidPainValid", "V", "hidROMValid", "V", "hidPatScheduledValid", "V", "hidPatTreatValid", "V"}
 
     Private ReadOnly _cookies As New CookieContainer
@@ -39,6 +39,11 @@ Public Class Browser
             form(values(i)) = values(i + 1)
         Next
         Return Send(_url, String.Join("&", form.Select(Function(f) WebUtility.UrlEncode(f.Key) & "=" & WebUtility.UrlEncode(f.Value))), "application/x-www-form-urlencoded")
+    End Function
+
+    ''' <summary>Posts Save with every section flag set and the given fields (names and values in pairs).</summary>
+    Public Function Save(ByVal ParamArray fields() As String) As String
+        Return Post("btSave", Flags.Concat(fields).ToArray())
     End Function
 
     Public Function Send(ByVal url As String, ByVal body As String, ByVal contentType As String) As String

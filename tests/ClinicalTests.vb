@@ -46,7 +46,7 @@ Public Class ClinicalTests
         Assert.Contains("Patient Already Discharged", browser.Messages())
         Assert.Contains("disabled=""disabled""", browser.Tag("btSave"))
         Assert.Contains("disabled=""disabled""", browser.Tag("BtnNew"))
-        browser.Post("btSave", Browser.Flags.Concat({"20001", "Back pain"}).ToArray())
+        browser.Save("20001", "Back pain")
         Assert.Equal("0", Db.Scalar("SELECT COUNT(*) FROM EMR_ICN"))
     End Sub
 End Class

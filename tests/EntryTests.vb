@@ -6,7 +6,7 @@ Public Class EntryTests
 
     ''' <summary>Opens the in-patient page and saves it with the chief complaint and the given fields.</summary>
     Private Function Save(ByVal browser As Browser, ByVal complaint As String, ByVal ParamArray fields() As String) As String
-        Return browser.Post("btSave", Browser.Flags.Concat({"20001", complaint}).Concat(fields).ToArray())
+        Return browser.Save({"20001", complaint}.Concat(fields).ToArray())
     End Function
 
     Private Function Saved(ByVal node As String) As String()
@@ -44,9 +44,9 @@ Public Class EntryTests
     Public Sub SaveChecksStoreNothing()
         Dim browser As New Browser()
         browser.Open(Browser.InPatient)
-        browser.Post("btSave", Browser.Flags.Concat({"hidLabValid", "I", "20001", "x"}).ToArray())
+        browser.Save("hidLabValid", "I", "20001", "x")
         Assert.Contains("Please mark Lab/Imaging", browser.Messages())
-        browser.Post("btSave", Browser.Flags.Concat({"hidPatTreatValid", "", "20001", "x"}).ToArray())
+        browser.Save("hidPatTreatValid", "", "20001", "x")
         Assert.Contains("Please mark patient treat", browser.Messages())
         Save(browser, "")
         Assert.Contains("Chief Complaint Cannot be blank", browser.Messages())

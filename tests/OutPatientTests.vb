@@ -10,7 +10,7 @@ Public Class OutPatientTests
     End Sub
 
     Private Sub Save(ByVal browser As Browser, ByVal complaint As String)
-        browser.Post("btSave", Browser.Flags.Concat({"20001", complaint}).ToArray())
+        browser.Save("20001", complaint)
         Assert.Contains("Data Saved", browser.Messages())
     End Sub
 
