@@ -2,7 +2,7 @@ Imports Mono.Data.Sqlite
 
 ''' <summary>The site's database, read and reset by the tests.</summary>
 Public Module Db
-    Private ReadOnly File As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "src", "App_Data", "emr.db"))
+    Private ReadOnly File As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Browser).Assembly.Location), "..", "..", "src", "App_Data", "emr.db"))
 
     Public Function Query(ByVal sql As String) As DataTable
         Dim dt As New DataTable
