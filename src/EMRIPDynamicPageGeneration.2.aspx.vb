@@ -192,7 +192,7 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
         If Not valid Then
             ' The message goes inside a single-quoted script string as the second argument to
             ' ShowError.
-            _genFun.RunScript(Me, "ShowError('Error','" & strError & "')", False)
+            _genFun.RunScript(Me, "ShowError('Error','" & System.Web.HttpUtility.JavaScriptStringEncode(strError) & "')", False)
         End If
 
         Return valid

@@ -33,7 +33,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         ' Only the exact marker "<F>" hides the panel; the empty default and any other value leave
         ' it visible.
         If (divVisible = "<F>") Then
-            _divTable.Attributes.Add("style", "display:none")
+            _divTable.Style.Add("display", "none")
         End If
         _divTable.Controls.Add(Me.CreateDivHeaderLabel(StrConv(labelName, VbStrConv.ProperCase)))
         Return _divTable

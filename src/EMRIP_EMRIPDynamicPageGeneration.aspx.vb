@@ -188,7 +188,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
                     Dim _DivCheckText As New HtmlGenericControl("div")
                     _DivCheckText.Attributes.Add("style", "width:50%;")
-                    _DivCheckText.Attributes.Add("style", "float:left;")
+                    _DivCheckText.Style.Add("float", "left")
                     _DivCheckText.Attributes.Add("Class", "ClsTextDiv")
                     _TableCtrl.Attributes.Add("Class", "ControlLabel")
 
@@ -345,7 +345,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                     _TD = New HtmlTableCell
                     _TD.Controls.Add(_htmlObj)
 
-                    _TD.Attributes.Add("style", "float:right;padding-bottom:23px;padding:right:10px;")
+                    _TD.Attributes.Add("style", "float:right;padding-bottom:23px;padding-right:10px;")
                     _TR.Controls.Add(_TD)
                     _TableCtrl.Controls.Add(_TR)
 

@@ -179,7 +179,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                                 End If
                             Else
                                 If (Not String.IsNullOrEmpty(ControlValue.value.ToString.Trim())) Or (Not String.IsNullOrEmpty(ControlValue2.value.ToString.Trim())) Then
-                                    FindText = dr("EDC_DESC") & ":" & ControlValue.value.ToString & "," & ControlValue2.value.ToString
+                                    FindText = dr("EDC_DESC") & ":"
                                     If Not String.IsNullOrEmpty(ControlValue.value.ToString.Trim()) Then
                                         FindText = FindText + " " & ControlValue.value.ToString.Trim.Replace(vbLf, " ")
                                     End If
@@ -389,7 +389,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                             ' spaces.
                             If (Not String.IsNullOrEmpty(ControlValue.value)) And ControlValue.Value.ToString.Replace(" ", "").Trim.Replace(vbLf, " ") <> dr("EDC_CONTROLDATA").ToString.Split("|")(0).Replace(" ", "").Trim.Replace(vbLf, " ") Then
                                 If String.IsNullOrEmpty(FindText) Then
-                                    FindText = dr("EDC_DESC") & ":"
+                                    FindText = dr("EDC_DESC")
                                 End If
                                 FindText = FindText & ":" + " " & ControlValue.Value
 
@@ -427,7 +427,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                             End If
                             If (Not String.IsNullOrEmpty(ControlValue.value)) And ControlValue.Value.ToString.Replace(" ", "").Trim.Replace(vbLf, " ") <> dr("EDC_CONTROLDATA").ToString.Split("|")(0).Replace(" ", "").Trim.Replace(vbLf, " ") Then
                                 If String.IsNullOrEmpty(FindText) Then
-                                    FindText = dr("EDC_DESC") & ":"
+                                    FindText = dr("EDC_DESC")
                                 End If
                                 FindText = FindText & ":" + " " & ControlValue.Value
 

@@ -94,14 +94,14 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
         If String.IsNullOrEmpty(hdnIcnSlno.Value) And String.IsNullOrEmpty(_EMRIPDynamicPageGenerationDto.IcnSlno) Then
             _EMRIPDynamicPageGenerationDto.IcnSlno = 0
-        Else
+        ElseIf Not String.IsNullOrEmpty(hdnIcnSlno.Value) Then
             _EMRIPDynamicPageGenerationDto.IcnSlno = hdnIcnSlno.Value
         End If
 
         If Not IsNothing(Request("SingleUse")) Then
             If Request("SingleUse") = "True" Then
                 DtSaved = _IPDynamicPageGenerationBll.GetSavedPageData(_EMRIPDynamicPageGenerationDto, True, Request("Drwise"))
-                If Not IsNothing(DtSaved) And DtSaved.Rows.Count > 0 Then
+                If Not IsNothing(DtSaved) AndAlso DtSaved.Rows.Count > 0 Then
                     If Not IsDBNull(DtSaved.Rows(0).Item("OPN_KEY")) Then
                         If NewVisit Then
                             hdnOpnKey.Value = DtSaved.Rows(0).Item("OPN_KEY")

@@ -31,11 +31,13 @@ Public Class OutPatientTests
         Dim browser As New Browser()
         browser.Open(Browser.OutPatient("7001", LastWeek))
         Save(browser, "Earlier pain")
+        Save(browser, "Earlier pain")
         browser.Open(Browser.OutPatient("7002", Date.Today))
         Assert.Equal("", browser.Value("20001"))
         Db.Execute("UPDATE DOCTOR_SETTINGS SET LOAD_PREV_DYN_DATA = 'Y'")
         browser.Open(Browser.OutPatient("7002", Date.Today))
         Assert.Equal("Earlier pain", browser.Value("20001"))
+        Assert.Single(Regex.Matches(browser.Html, "name=""rptrPageLogList\$ctl\d+\$ExtrBtnEdit"""))
         Save(browser, "Pain today")
         Assert.Equal("7001:Earlier pain,7002:Pain today", String.Join(",", Db.Query("SELECT H.VSC_SLNO, V.ICC_DATA FROM EMR_ICN H JOIN EMR_ICC V ON V.ICN_SLNO = H.ICN_SLNO " &
                                                                                  "WHERE V.EDN_SLNO = 20001 ORDER BY H.ICN_SLNO").AsEnumerable().Select(Function(r) r(0).ToString() & ":" & r(1).ToString())))
