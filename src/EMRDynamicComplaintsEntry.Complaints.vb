@@ -9,8 +9,6 @@ Imports System.Data
 Imports Cylaza.Sysatro.CAS.Domain
 Imports Cylaza.Sysatro.CAS.Core
 Partial Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
-
 
     Private Sub FillUpComplaints(ByVal TemplateNo As String)
         Try

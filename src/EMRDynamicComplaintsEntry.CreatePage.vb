@@ -6,7 +6,6 @@ Imports Cylaza.Sysatro.CAS.Domain
 Imports Cylaza.Sysatro.CAS.Core
 
 Partial Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
 
     Private Function CreatePageFor(_PgType As String, Optional LoadFirstTime As Boolean = False) As Boolean
 

@@ -18,12 +18,6 @@ Imports System.Data.OleDb
 Imports System.Web.UI.HtmlControls
 Imports System.Web.Script.Services
 Partial Public Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
-    Implements System.Web.SessionState.IRequiresSessionState
-
-#Region "Local Variables"
-
-#End Region
 
     Public Function GetSavedDataForControl(ByVal _dtData As DataTable, CntrId As String) As String
         If Not IsNothing(_dtData) Then

@@ -15,8 +15,6 @@ Imports System.Reflection
 
 
 Partial Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
-    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Sub ShowHideAutoFillTemplateButton()
         Try

@@ -19,8 +19,6 @@ Imports Newtonsoft.Json
 
 
 Partial Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
-    Implements System.Web.SessionState.IRequiresSessionState
 
 #Region "        Goto Label Header       "
     Private Sub LoadGotoLabels()

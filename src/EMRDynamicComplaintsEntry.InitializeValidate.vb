@@ -4,7 +4,6 @@ Imports Cylaza.Sysatro.CAS.Domain
 Imports Cylaza.Sysatro.CAS.Web.CylazaUtilityWebsite
 
 Partial Public Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
 
     Public Sub InitializePage()
         Dim strDoCode As String = Request("DoCode").ToString

@@ -12,8 +12,6 @@ Imports System.Web.Services
 Imports System.Convert
 Partial Class EMR_EMRIPDynamicPageGeneration
 
-    Inherits System.Web.UI.Page
-
 #Region "AddLabelForControl"
     ''' <summary>
     ''' Wraps the generated control _htmlObj with its caption LblName and returns the wrapper,

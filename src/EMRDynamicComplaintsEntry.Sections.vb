@@ -13,7 +13,6 @@ Imports System.Data.SqlClient
 
 Partial Class EMR_EMRIPDynamicPageGeneration
 
-    Inherits System.Web.UI.Page
     Private Function CreateNewDiv(ByVal labelName As String, Optional ByVal _divId As String = "", Optional ByVal divVisible As String = "", Optional ByVal IsChild As Boolean = False) As HtmlControls.HtmlGenericControl
         Dim _divTable As New HtmlControls.HtmlGenericControl("div")
         ' An empty id adds no ID attribute; otherwise the id gets the "divfor_" prefix.
@@ -82,8 +81,5 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             Return New HtmlControls.HtmlTable()
         End Try
     End Function
-#Region "Events"
-
-#End Region
 
 End Class

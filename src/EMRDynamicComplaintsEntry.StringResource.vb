@@ -2,7 +2,6 @@ Imports System.Resources
 Imports System.Web.UI
 
 Partial Class EMR_EMRIPDynamicPageGeneration
-    Inherits System.Web.UI.Page
 
     ''' <summary>
     ''' The compiled page (ASP.emr_emrdynamiccomplaintsentry_aspx) reads its literal markup by offset

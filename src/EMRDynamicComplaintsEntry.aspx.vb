@@ -4,6 +4,7 @@ Imports System.Web.UI
 Imports System.Net.Mail
 Partial Class EMR_EMRIPDynamicPageGeneration
     Inherits System.Web.UI.Page
+    Implements System.Web.SessionState.IRequiresSessionState
     ''' <summary>
     ''' A Page object is created for each request, so this helper and the Random below start fresh
     ''' on every postback and keep nothing between requests.
