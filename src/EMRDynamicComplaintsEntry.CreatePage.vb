@@ -9,7 +9,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
     Private Function CreatePageFor(_PgType As String, Optional LoadFirstTime As Boolean = False) As Boolean
 
-        Dim DtToGenerate As New DataTable
+        Dim DtToGenerate As DataTable
 
         Dim DtSaved As New DataTable
         Dim DtSavedSingleUse As DataTable
@@ -18,13 +18,10 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         Dim _EMRIPDynamicPageGenerationDto As New EMRIPDynamicPageGenerationDto
 
         Dim DivMain As HtmlGenericControl
-        Dim NewParentControl As HtmlGenericControl ' New Div Area
         Dim CurrentDiv As HtmlGenericControl
         Dim FirstControl As Object
         Dim SecondControl As Object
-        Dim DivFound As Boolean
         Dim dynamicdiv As HtmlGenericControl
-        Dim InnerLevel As Integer
         Dim StatusOfFunctions As Boolean
         Dim NewVisit As Boolean
         Dim CurrentLevel As Integer = 1
@@ -49,10 +46,8 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         Else
             Dim objbllsettings As SettingsBLL
             Dim settingsdto As New DoctorSettingsDto
-            Dim visitdate As DateTime
             objbllsettings = New SettingsBLL
             settingsdto = objbllsettings.GetDoctorSettings(Request("DoCode"))
-            _genFun.ConvertToDate(Request("VisitDate"), visitdate, "dd/MM/yyyy")
             If settingsdto.LoadPrevDynData Then
                 _EMRIPDynamicPageGenerationDto.VisitSlNo = Request("visitno")
                 DtSavedSingleUse = _IPDynamicPageGenerationBll.GetSavedPageData(_EMRIPDynamicPageGenerationDto, False, Request("Drwise"))
@@ -264,10 +259,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
                         Case "JUMPCHECKBOX"
 
-                            Dim DynamicCheckbox As HtmlInputCheckBox
-                            DynamicCheckbox = New HtmlInputCheckBox
-                            DynamicCheckbox.Checked = True
-
                             SecondControl = New HtmlInputCheckBox
                             SecondControl.ID = DtToGenerate.Rows(i).Item("EDN_SLNO")
                             SecondControl.Attributes.Add("runat", "server")
@@ -287,7 +278,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                                     SecondControl.Checked = False
                                 End If
                             End If
-                            Exit Select
 
                         Case "BUTTONCHECKBOX"
 
@@ -339,8 +329,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                         Case "DROPDOWN"
 
 
-                            Dim postSelected As New DropDownList
-                            postSelected.SelectedValue = ""
                             SecondControl = New DropDownList
                             SecondControl.id = DtToGenerate.Rows(i).Item("EDN_SLNO")
                             SecondControl.Attributes.Add("runat", "server")
@@ -372,9 +360,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
                         Case "DROPDOWNLISTS"
 
-
-                            Dim postSelected As New DropDownList()
-                            postSelected.SelectedValue = ""
 
                             SecondControl = New DropDownList()
                             SecondControl.id = DtToGenerate.Rows(i).Item("EDN_SLNO")
@@ -737,7 +722,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                             CurrentDiv.Attributes.Add("class", "Clear")
                             DivMain.Controls.Add(CurrentDiv)
                             NewControlStack.Push(DivMain)
-                            DivMain = New HtmlGenericControl()
                             Dim strDivDesc As String = ""
 
                             If Not IsDBNull(DtToGenerate.Rows(i).Item("EDN_PARENTSLNO")) Then
@@ -808,14 +792,12 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                     ElseIf CurrentLevel < Convert.ToInt32(DtToGenerate.Rows(i).Item("Level")) And (Not IsDBNull(DtToGenerate.Rows(i - 1).Item("EDC_CONTROLTYPE"))) Then ' Added on 09/11/2015 for creating new Div and adding controls in new Div
                         Dim divdesc As String
                         Dim outerDivMain As HtmlGenericControl
-                        Dim innerdivmain As HtmlGenericControl
                         divdesc = ""
                         If (DtToGenerate.Rows(i - 1).Item("EDC_CONTROLTYPE") <> "NEWDIV") Then
                             outerDivMain = New HtmlGenericControl("div")
                             outerDivMain.Attributes.Add("class", "Clear")
                             DivMain.Controls.Add(outerDivMain)
                             NewControlStack.Push(DivMain)
-                            DivMain = New HtmlGenericControl()
                             'end of creation of newdiv
                             'creates NewDiv for controls to be added to new Div 
                             DivMain = CreateNewDiv(DtToGenerate.Rows(i - 1).Item("EDC_DESC"), DtToGenerate.Rows(i - 1).Item("EDN_SLNO"), divdesc, False)
@@ -828,9 +810,8 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                         If DtToGenerate.Rows(i).Item("EDC_CONTROLTYPE") <> "NEWDIV" Then
                             NewControlStack.Push(DivMain)
                         End If
-                        Dim innerdivmain As New HtmlGenericControl
+                        Dim innerdivmain As HtmlGenericControl
                         Dim NewDIVCurr As HtmlGenericControl
-                        NewDIVCurr = New HtmlGenericControl
 
                         Dim LocalCount As Integer
                         LocalCount = NewControlStack.Count
@@ -845,7 +826,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
                             dynamicdiv = NewControlStack.Pop
                             dynamicdiv.Controls.Add(AddLabelForControl(DtToGenerate.Rows(i).Item("EDC_DESC"), SecondControl, DtToGenerate.Rows(i).Item("EDC_CONTROLTYPE"), FirstControl, ""))
-                            DivMain = New HtmlGenericControl
                             DivMain = dynamicdiv
                             CurrentLevel = Convert.ToInt32(DtToGenerate.Rows(i).Item("Level"))
                         End If
@@ -858,8 +838,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
             NewControlStack.Push(DivMain)
             Dim CrtDiv, ParentDiv As HtmlGenericControl
-            ParentDiv = New HtmlGenericControl
-            CrtDiv = New HtmlGenericControl
             Do While NewControlStack.Count > 1
                 CrtDiv = NewControlStack.Pop()
                 ParentDiv = NewControlStack.Pop()

@@ -40,7 +40,7 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
 
         Try
 
-            Dim TreeList As DataTable = New DataTable()
+            Dim TreeList As DataTable
             Dim objDA As EMRIPDynamicPageGenerationBLL = New EMRIPDynamicPageGenerationBLL()
             Dim objDto As EMRIPDynamicPageGenerationDto = New EMRIPDynamicPageGenerationDto()
             Dim objOpCDto As OpConsultDto = New OpConsultDto()
@@ -50,7 +50,7 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
             TreeList = objDA.GenerateTreeForType(Request("PageType"), "")
             If Not IsNothing(TreeList) Then
                 For Each dr As DataRow In TreeList.Rows
-                    Dim oVal As Object = New Object
+                    Dim oVal As Object
                     If Not IsDBNull(dr("EDC_CONTROLTYPE")) Then
                         Dim objDtl As EMRIPDynamicPageGenerationEntry = New EMRIPDynamicPageGenerationEntry
                         Select Case dr("EDC_CONTROLTYPE")
@@ -69,10 +69,8 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
                                 objDtl.IccData = oVal.value
                                 objDtl.EdnSlno = dr("EDN_SLNO").ToString.Trim
                             Case "DBLTEXTAREA"
-                                oVal = New Object
                                 oVal = PlsHldrDynamicContent.FindControl(dr("EDN_SLNO").ToString)
                                 objDtl.IccData = oVal.value
-                                oVal = New Object
                                 oVal = PlsHldrDynamicContent.FindControl("TextAreaFor_" & dr("EDN_SLNO").ToString)
                                 objDtl.IccData = objDtl.IccData & ">" & oVal.value
                                 objDtl.EdnSlno = dr("EDN_SLNO").ToString.Trim
@@ -119,14 +117,12 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
                             Case "DROPDOWNFREETEXT"
                                 oVal = PlsHldrDynamicContent.FindControl("TextAreaFor_" & dr("EDN_SLNO").ToString)
                                 objDtl.IccData = oVal.value
-                                oVal = New Object
                                 oVal = PlsHldrDynamicContent.FindControl(dr("EDN_SLNO").ToString)
                                 objDtl.IccData = objDtl.IccData & "|" & oVal.SelectedValue
                                 objDtl.EdnSlno = dr("EDN_SLNO").ToString.Trim
                             Case "TEXTDROPDOWN"
                                 oVal = PlsHldrDynamicContent.FindControl("TextBoxFor_" & dr("EDN_SLNO").ToString)
                                 objDtl.IccData = oVal.text
-                                oVal = New Object
                                 oVal = PlsHldrDynamicContent.FindControl(dr("EDN_SLNO").ToString)
                                 objDtl.IccData = objDtl.IccData & "|" & oVal.SelectedValue
                                 objDtl.EdnSlno = dr("EDN_SLNO").ToString.Trim
@@ -254,16 +250,14 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
                 Else
                     objDto.VisitSlNo = Request("VisitNo")
 
-                    Dim ObjOpConsult As OpConsultBLL = New OpConsultBLL()
-                    Dim dt As DataTable = New DataTable()
+                    Dim dt As DataTable
                     'Updating result ready status
-                    ObjOpConsult.UpdateRsltReadyStatus(Request("VisitNo"), hdnDocCode.Value)
-                    dt = ObjOpConsult.GetReconsultstatus(Request("VisitNo"), Request("DoCode"))
+                    objOpC.UpdateRsltReadyStatus(Request("VisitNo"), hdnDocCode.Value)
+                    dt = objOpC.GetReconsultstatus(Request("VisitNo"), Request("DoCode"))
                     If Not dt Is Nothing Then
                         If dt.Rows.Count > 0 Then
                             If (Not IsDBNull(dt.Rows(0)("VSC_STATUS")) And Not IsDBNull(dt.Rows(0)("RECONSULT"))) AndAlso (dt.Rows(0)("VSC_STATUS") = "C" And dt.Rows(0)("RECONSULT") = "Y") Then
-                                If ObjOpConsult.ChangeReconsultStatus(Request("VisitNo"), Request("Docode")) = True Then
-                                Else
+                                If Not objOpC.ChangeReconsultStatus(Request("VisitNo"), Request("Docode")) Then
                                     RunScript("ShowError('Error','Unable to update visit status');", False)
                                 End If
                             End If
@@ -306,7 +300,7 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
     End Sub
     Public Sub FillPreviousListRepeater()
         Dim objDA As EMRIPDynamicPageGenerationBLL = New EMRIPDynamicPageGenerationBLL
-        Dim dtProcList As DataTable = New DataTable
+        Dim dtProcList As DataTable
         Dim objDto As EMRIPDynamicPageGenerationDto = New EMRIPDynamicPageGenerationDto
 
         objDto.IpNo = Request("IpNo")
@@ -332,7 +326,6 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
 
         Dim objDA As EMRIPDynamicPageGenerationBLL = New EMRIPDynamicPageGenerationBLL
         Dim objDto As EMRIPDynamicPageGenerationDto = New EMRIPDynamicPageGenerationDto
-        Dim dtProcList As DataTable = New DataTable
 
         objDto.IpNo = Request("IpNo")
         objDto.EdnType = Request("PageType")

@@ -7,8 +7,8 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
 
     Public Sub InitializePage()
         Dim strDoCode As String = Request("DoCode").ToString
-        Dim objDoctor As New Cylaza.Sysatro.CAS.Domain.DoctorBLL
-        Dim outDtDocName As New DataTable
+        Dim objDoctor As New DoctorBLL
+        Dim outDtDocName As DataTable
         ' Single quotes in DoCode are doubled so they stay inside the quoted literal of the
         ' filter.
         outDtDocName = objDoctor.GetDatatable("A.DO_CODE='" & strDoCode.Replace("'", "''") & "'", "", "", "")
@@ -34,15 +34,11 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
     Public Function ValidatePage() As Boolean
         Dim strError As String = ""
         Dim valid As Boolean = True
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim emrDynamicPageGen As New EMRIPDynamicPageGenerationBLL()
-        Dim emrDynamicPageGenDto As New EMRIPDynamicPageGenerationDto
-        Dim result As Integer
         ' obj has no declared type, so .value and .Text are bound late. Text-area types must
         ' expose Value, and the other types must expose Text.
         Dim obj
-
-        result = 1
 
         Dim inputString As String = txt_DateTime.Value
         If String.IsNullOrEmpty(inputString) Then
@@ -63,7 +59,6 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
 
         If Not IsNothing(dt) Then
             For Each dr As DataRow In dt.Rows
-                obj = New [Object]
                 ' Rows with no control type are skipped. Types not listed below are also ignored.
                 If Not IsDBNull(dr("EDC_CONTROLTYPE")) Then
                     Dim emrDynamicPageGenEntry As New EMRIPDynamicPageGenerationEntry

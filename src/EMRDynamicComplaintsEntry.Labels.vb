@@ -269,7 +269,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                     Return _DivtextArea
                 Case "TEXTAREASMALL" 'only in Doctorreview
                     _TableCtrl.Attributes.Add("width", "100%")
-                    Dim _SmallTextDiv As New HtmlGenericControl("div")
                     _TD = New HtmlTableCell
                     _TD.InnerText = LblName
                     _TD.Attributes.Add("style", "width:4%;")
@@ -327,7 +326,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                     _Div1.Controls.Add(_TableCtrl)
                     Return _Div1
                 Case "NORMALCHECKBOX" 'only in subhead  Smoking 
-                    Dim _NormCheckBox As New CheckBox
                     Dim _DivNormalCheckBox As New HtmlGenericControl("div")
                     _TableCtrl.Attributes.Add("width", "100%")
                     _DivNormalCheckBox.Style.Add("float", "left")

@@ -6,15 +6,10 @@ Partial Class EMR_EMRIPDynamicPageGeneration
     Inherits System.Web.UI.Page
     Implements System.Web.SessionState.IRequiresSessionState
     ''' <summary>
-    ''' A Page object is created for each request, so this helper and the Random below start fresh
-    ''' on every postback and keep nothing between requests.
+    ''' A Page object is created for each request, so this helper starts fresh on every postback
+    ''' and keeps nothing between requests.
     ''' </summary>
     Dim _genFun As New GenFunction
-    ''' <summary>
-    ''' This Random is seeded from the system clock when the page is constructed, so pages created
-    ''' within the same clock tick draw the same sequence.
-    ''' </summary>
-    Private rand As New Random
     ''' <summary>
     ''' Each field here is filled by ASP.NET from the server control whose id matches the field name
     ''' in the markup. If a control is renamed or removed, its field stays Nothing and the first use
