@@ -13,19 +13,10 @@ Partial Class EMR_EMRIPDynamicPageGeneration
     Private Sub FillUpComplaints(ByVal TemplateNo As String)
         Try
             Dim dynPage As New EMRIPDynamicPageGenerationBLL
-            Dim dsviewpage As New DataTable
-            Dim dtValue As New DataTable
+            Dim dsviewpage As DataTable
             Dim FindText As String = ""
             Dim seperator As String = ""
-            Dim FindTextValue As String = ""
-            Dim FindTextBoxVal As String = ""
-            Dim FindTextDoctorName As String = ""
             Dim FindMaintextValue As String = ""
-            Dim First As String = ""
-            Dim Second As String = ""
-            Dim Third As String = ""
-            Dim controlName As String = ""
-            Dim Fourth As String = ""
             Dim textvalue As String = ""
             Dim Durat As String = ""
             Dim comp As String = ""
@@ -35,7 +26,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
             dsviewpage = dynPage.GenerateTreeForType(Request("PageType"), "")
 
-            Dim dtfiltered As New DataTable
+            Dim dtfiltered As DataTable
 
             ' If no row carries this template number, CopyToDataTable throws, the Catch below logs
             ' it, and nothing is appended or cleared.
@@ -62,8 +53,8 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                     ' These are late-bound. If FindControl returns Nothing, or a control lacks the
                     ' property used (.value, .Checked, .SelectedValue, .Text), the exception ends
                     ' the whole method in the Catch.
-                    Dim ControlValue As Object = New Object
-                    Dim ControlValue2 As Object = New Object
+                    Dim ControlValue As Object
+                    Dim ControlValue2 As Object
                     ' The match is exact. A control type not listed here adds no text.
                     Select Case dr("EDC_CONTROLTYPE")
                         Case "TEXTAREA"
@@ -82,15 +73,15 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                                 End If
                             End If
                         Case "TEXTAREASMALL"
-                            Dim aa As String = ""
-                            Dim bb As String = ""
-                            Dim cc As String = ""
-                            Dim dd As String = ""
-                            Dim ee As String = ""
-                            Dim ff As String = ""
-                            Dim gg As String = ""
-                            Dim hh As String = ""
-                            Dim ii As String = ""
+                            Dim rational1 As String = ""
+                            Dim rational2 As String = ""
+                            Dim rational3 As String = ""
+                            Dim rational4 As String = ""
+                            Dim rational5 As String = ""
+                            Dim rational6 As String = ""
+                            Dim rational7 As String = ""
+                            Dim rational8 As String = ""
+                            Dim rational9 As String = ""
 
                             ControlValue = PlsHldrDynamicContent.FindControl(dr("EDN_SLNO").ToString)
                             Dim rationalTextCheck As String = ControlValue.value.ToString
@@ -100,52 +91,52 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                             ' again, so if two hidden values equal the text, it appears twice.
                             If Not IsDBNull(dr("EDC_CONTROLDATA")) Then
                                 If hidRationalVal1.Value = "" Then
-                                    aa = ""
+                                    rational1 = ""
                                 ElseIf rationalTextCheck = hidRationalVal1.Value.ToString Then
-                                    aa = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational1 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal2.Value = "" Then
-                                    bb = ""
+                                    rational2 = ""
                                 ElseIf rationalTextCheck = hidRationalVal2.Value.ToString Then
-                                    bb = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational2 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal3.Value = "" Then
-                                    cc = ""
+                                    rational3 = ""
                                 ElseIf rationalTextCheck = hidRationalVal3.Value.ToString Then
-                                    cc = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational3 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal4.Value = "" Then
-                                    dd = ""
+                                    rational4 = ""
                                 ElseIf rationalTextCheck = hidRationalVal4.Value.ToString Then
-                                    dd = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational4 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal5.Value = "" Then
-                                    ee = ""
+                                    rational5 = ""
                                 ElseIf rationalTextCheck = hidRationalVal5.Value.ToString Then
-                                    ee = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational5 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal6.Value = "" Then
-                                    ff = ""
+                                    rational6 = ""
                                 ElseIf rationalTextCheck = hidRationalVal6.Value.ToString Then
-                                    ff = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational6 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal7.Value = "" Then
-                                    gg = ""
+                                    rational7 = ""
                                 ElseIf rationalTextCheck = hidRationalVal7.Value.ToString Then
-                                    gg = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational7 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal8.Value = "" Then
-                                    hh = ""
+                                    rational8 = ""
                                 ElseIf rationalTextCheck = hidRationalVal8.Value.ToString Then
-                                    hh = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational8 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
                                 If hidRationalVal9.Value = "" Then
-                                    ii = ""
+                                    rational9 = ""
                                 ElseIf rationalTextCheck = hidRationalVal9.Value.ToString Then
-                                    ii = dr("EDC_DESC") & ":" & ControlValue.value.ToString
+                                    rational9 = dr("EDC_DESC") & ":" & ControlValue.value.ToString
                                 End If
 
-                                FindText = aa + bb + cc + dd + ee + ff + gg + hh + ii
+                                FindText = rational1 + rational2 + rational3 + rational4 + rational5 + rational6 + rational7 + rational8 + rational9
                             Else
                                 If Not String.IsNullOrEmpty(ControlValue.value.ToString.Trim()) Then
                                     FindText = dr("EDC_DESC") & ":" & ControlValue.value.ToString
@@ -301,9 +292,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                                     FindText = FindText & " " & ControlValue2.SelectedValue
                                 End If
 
-                                If Not String.IsNullOrEmpty(FindText) Then
-                                    FindText = FindText
-                                End If
                             End If
                         Case "DATETEXTBOX"
                             ControlValue = PlsHldrDynamicContent.FindControl(dr("EDN_SLNO").ToString)
@@ -450,12 +438,11 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                         ' A row with no parent gets no group heading. Its text is used as it is.
                         If IsDBNull(dr("EDN_PARENTSLNO")) Then
                         Else
-                            Dim Splitresult As String() = New String(5) {}
+                            Dim Splitresult As String()
 
                             Dim parentslno As String = dr("EDN_PARENTSLNO")
                             Dim selectedslno As String = dr("EDN_SLNO")
                             Dim Display As String = hidDivText.Value.Trim()
-                            Dim DisplayTxt As String = hidDivTxt1.Value.Trim()
                             ' FirstOrDefault returns Nothing if the parent row is absent. Reading
                             ' EDC_DESC then throws into the Catch.
                             Dim FindParentRows As DataRow = dsviewpage.Select("EDN_SLNO=" & parentslno, "").FirstOrDefault()

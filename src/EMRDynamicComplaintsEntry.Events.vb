@@ -19,11 +19,10 @@ Partial Class EMR_EMRIPDynamicPageGeneration
     Private Sub ShowHideAutoFillTemplateButton()
         Try
 
-            Dim PortalBLL As New EMRIPDynamicPageGenerationBLL
-            Dim dt As New System.Data.DataTable
-            dt = PortalBLL.GenerateTreeForType(Request("PageType"), "")
+            Dim objBLL As New EMRIPDynamicPageGenerationBLL
+            Dim dt As DataTable = objBLL.GenerateTreeForType(Request("PageType"), "")
 
-            Dim rows() As System.Data.DataRow = dt.Select(" EDN_TEMPLATESLNO is not null", "")
+            Dim rows() As DataRow = dt.Select(" EDN_TEMPLATESLNO is not null", "")
 
             If rows.Count > 0 Then
                 Me.btnFillTemplate.Visible = True
@@ -127,9 +126,8 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
     Private Sub DisableControls()
         Try
-            Dim OpCreB As New OpConsultBLL
-            Dim Edit As Boolean
-            Edit = OpCreB.IsEditable(Request("VisitNo"), Request("pt_no"), Request("DoCode"))
+            Dim objOpConsult As New OpConsultBLL
+            Dim Edit As Boolean = objOpConsult.IsEditable(Request("VisitNo"), Request("pt_no"), Request("DoCode"))
             If Edit = False Then
                 Me._genFun.RunScript(Me, "$(document).ready(function() {    " &
                                 "$('input, select,  textarea').attr('disabled','disabled'); });", False)
@@ -137,7 +135,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             End If
 
         Catch ex As Exception
-            Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
@@ -242,11 +239,11 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             End If
 
             If ValidatePage() = False Then Exit Sub
-            Dim DynamicControl As EMRIPDynamicPageGenerationDto = SavePage()
-            If Not IsNothing(DynamicControl) Then
+            Dim savedEntry As EMRIPDynamicPageGenerationDto = SavePage()
+            If Not IsNothing(savedEntry) Then
                 FillPreviousListRepeater()
-                hdnOpnKey.Value = DynamicControl.OpnKey
-                hdnIcnSlno.Value = DynamicControl.IcnSlno
+                hdnOpnKey.Value = savedEntry.OpnKey
+                hdnIcnSlno.Value = savedEntry.IcnSlno
                 PlsHldrDynamicContent.Controls.Clear()
                 Me.CreatePageFor(Request("PageType"), False)
 
@@ -312,8 +309,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         End Try
     End Sub
 
-    Private Function GetIntakeDrainage(ByVal _defualt As String) As String
-        Dim returnval As String = ""
+    Private Function GetIntakeDrainage(ByVal _default As String) As String
         Dim _ipIntakeOutputBLL As New IntakeOutputBLL
         Dim dt As DataTable
         Dim entdate As Date
@@ -321,15 +317,13 @@ Partial Class EMR_EMRIPDynamicPageGeneration
         Me._genFun.ConvertToDate(_entdate, entdate, "dd/MM/yyyy hh:mm:ss tt")
         Try
             dt = _ipIntakeOutputBLL.GetIntakeDrainageSum(Request("IpNo"), entdate)
-            Select Case _defualt.ToUpper
+            Select Case _default.ToUpper
                 Case "[*INTAKE*]"
-                    returnval = dt.Rows(0)("INTAKE_SUM").ToString
-                    Return returnval
+                    Return dt.Rows(0)("INTAKE_SUM").ToString
                 Case "[*DRAINAGE*]"
-                    returnval = dt.Rows(0)("DRAIN_SUM").ToString
-                    Return returnval
+                    Return dt.Rows(0)("DRAIN_SUM").ToString
                 Case Else
-                    Return _defualt
+                    Return _default
 
             End Select
         Catch ex As Exception
@@ -344,7 +338,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
 
     Private Sub LoadBMIDetails()
         Try
-            Dim VitalsBLL As New VitalsBLL()
+            Dim objVitals As New VitalsBLL()
             Dim dtBMI As New DataTable
             Dim DoCode As String
             Dim PtNo As String
@@ -355,9 +349,9 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             DoCode = Request("DoCode")
 
             If Request("CallFrom") = "Follow" Then
-                dtBMI = VitalsBLL.GetBMIDetails(PtNo, VisitNo, DoCode, "Y")
+                dtBMI = objVitals.GetBMIDetails(PtNo, VisitNo, DoCode, "Y")
             Else
-                dtBMI = VitalsBLL.GetBMIDetails(PtNo, VisitNo, DoCode, "")
+                dtBMI = objVitals.GetBMIDetails(PtNo, VisitNo, DoCode, "")
             End If
 
             If dtBMI.Rows.Count > 0 Then
@@ -365,8 +359,8 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             Else
                 Bmi = "0.00"
             End If
-            hdnBMI.Value = Bmi.ToString
-            RunScript("$('#" & HttpUtility.JavaScriptStringEncode(CtrlId.Value) & "').val('" & HttpUtility.JavaScriptStringEncode(Bmi.ToString) & "');", False)
+            hdnBMI.Value = Bmi
+            RunScript("$('#" & HttpUtility.JavaScriptStringEncode(CtrlId.Value) & "').val('" & HttpUtility.JavaScriptStringEncode(Bmi) & "');", False)
 
 
             RunScript("$('#" & HttpUtility.JavaScriptStringEncode(CtrlId.Value) & "').focus();", False)
@@ -379,7 +373,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
     Public Shared Function LoadBMIDetailsWeb(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim _genFun As New GenFunction
         Try
-            Dim VitalsBLL As New VitalsBLL()
+            Dim objVitals As New VitalsBLL()
             Dim dtBMI As New DataTable
             Dim DoCode As String
             Dim PtNo As String
@@ -393,9 +387,9 @@ Partial Class EMR_EMRIPDynamicPageGeneration
             DoCode = paramData("DoCode")
 
             If paramData("CallFrom") = "Follow" Then
-                dtBMI = VitalsBLL.GetBMIDetails(PtNo, VisitNo, DoCode, "Y")
+                dtBMI = objVitals.GetBMIDetails(PtNo, VisitNo, DoCode, "Y")
             Else
-                dtBMI = VitalsBLL.GetBMIDetails(PtNo, VisitNo, DoCode, "")
+                dtBMI = objVitals.GetBMIDetails(PtNo, VisitNo, DoCode, "")
             End If
 
             If dtBMI.Rows.Count > 0 Then
@@ -404,7 +398,7 @@ Partial Class EMR_EMRIPDynamicPageGeneration
                 Bmi = "0.00"
             End If
 
-            returnVal.Add("BMI", Bmi.ToString)
+            returnVal.Add("BMI", Bmi)
 
             Return returnVal
 
@@ -424,10 +418,6 @@ Partial Class EMR_EMRIPDynamicPageGeneration
     End Sub
 
     Protected Sub btnEnterComplaints_ServerClick(sender As Object, e As EventArgs) Handles btnEnterComplaints.ServerClick
-        Dim dtTemplate As DataTable = New DataTable()
-        Dim PortalBll As EMRIPDynamicPageGenerationBLL = New EMRIPDynamicPageGenerationBLL()
-        dtTemplate = PortalBll.GenerateTreeForType(Request("PageType"), "")
-
         Dim selectedComplaints As String = hdnEnterComplaints.Value
 
         FillUpComplaints(selectedComplaints)
