@@ -274,7 +274,6 @@ Partial Public Class EMR_EMRIPDynamicPageGeneration
                 objDto.DoctorCode = hdnDocCode.Value
                 objDto.UserCode = Session("UserCode")
                 objDto.MultiHospitalCode = Session("HoCode")
-                _genFun.ConvertToDate(txt_DateTime.Value, objDto.CdEntDate, "dd/MM/yyyy hh:mm:ss tt")
 
                 Return objDA.SaveRequest(objDto)
 
